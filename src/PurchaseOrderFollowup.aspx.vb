@@ -112,6 +112,16 @@ Partial Class PharmacyStore_PurchaseOrderFollowup
         End Try
     End Function
 
+    <WebMethod()> _
+    Public Shared Function SearchItem(ByVal text As String) As List(Of String())
+        Return New PharmacyStoreBLL().SearchItem(text)
+    End Function
+
+    <WebMethod()> _
+    Public Shared Function SearchSupplier(ByVal text As String) As List(Of String())
+        Return New PharmacyStoreBLL().SearchSupplier(text)
+    End Function
+
     Protected Function TrimString(ByVal Val As Object) As String
         If IsDBNull(Val) Then
             Return ""

@@ -6,6 +6,7 @@ Imports System.Web.UI.WebControls
 Namespace ASP
     Public Class pharmacystore_purchaseorderfollowup_aspx
         Inherits Global.PharmacyStore_PurchaseOrderFollowup
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
