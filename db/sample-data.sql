@@ -43,6 +43,7 @@ INSERT INTO po_followup (poc_slno, it_code, pod_deldate, poc_remark) VALUES
     (2, '', current_date + 4, 'Supplier confirmed dispatch'),
     (3, '', current_date + 6, 'Called supplier, stock awaited'),
     (3, '', current_date + 8, 'Delivery moved by two days'),
+    (3, 'I04', current_date + 7, 'Gloves short at the supplier'),
     (3, 'I04', current_date + 9, 'Gloves come in the second lot');
 
 INSERT INTO user_rights VALUES

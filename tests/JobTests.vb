@@ -68,7 +68,7 @@ Public Class JobTests
     Public Sub EnterFollowupDetails_StoresNothingForAnInvalidDateOrAnUnchangedItem()
         Site.SignIn("SC01")
         Dim before As Object = Site.Scalar("SELECT count(*) FROM po_followup")
-        Assert.Equal(JsonValueKind.Null, Site.CallMethod("EnterFollowupDetails", "{""paramData"":{""itemDetail"":""1,31/02/2026,1,I01,,false," & Site.Today(-5) & """}}").ValueKind)
+        Assert.Equal(JsonValueKind.Null, Site.CallMethod("EnterFollowupDetails", "{""paramData"":{""itemDetail"":""1,2026-12-20,1,I01,,false," & Site.Today(-5) & """}}").ValueKind)
         Assert.Equal("1", Site.CallMethod("EnterFollowupDetails", "{""paramData"":{""itemDetail"":""1," & Site.Today(-5) & ",1,I01,,false," & Site.Today(-5) & """}}").GetProperty("success").GetString())
         Assert.Equal(before, Site.Scalar("SELECT count(*) FROM po_followup"))
     End Sub
