@@ -81,7 +81,7 @@ Namespace Cylaza.Sysatro.CAS.Domain
                 " LEFT JOIN LATERAL (SELECT x.pod_deldate, x.poc_remark FROM po_followup x WHERE x.poc_slno = p.poc_slno AND x.it_code = '' ORDER BY x.pof_slno DESC LIMIT 1) f ON true" &
                 " WHERE p.poc_status = 'O' AND p.stc_code = $1 AND p.pod_date BETWEEN $2 AND $3" &
                 " AND ($4 = '' OR EXISTS (SELECT 1 FROM po_item i WHERE i.poc_slno = p.poc_slno AND i.it_code = $4)) AND ($5 = '' OR p.suc_code = $5)" &
-                " ORDER BY p.pod_date, p.poc_slno", storeCounter, fromDate.Date, toDate.Date, itemCode, supplierCode)
+                " ORDER BY p.pod_date, p.poc_slno", storeCounter, fromDate, toDate, itemCode, supplierCode)
         End Function
 
         ''' <summary>
