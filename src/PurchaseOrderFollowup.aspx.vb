@@ -107,7 +107,7 @@ Partial Class PharmacyStore_PurchaseOrderFollowup
         Catch ex As Exception
             Dim _genFn As New GenFunction
             _genFn.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " + ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
-            Return ""
+            Return Nothing
         Finally
         End Try
     End Function
