@@ -13,7 +13,7 @@ url=http://127.0.0.1:8080
 install_missing() {
     local missing="" p
     for p in mono-complete mono-fastcgi-server4 nginx-light postgresql; do
-        dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"
+        [ "$(dpkg-query -W -f='${db:Status-Status}' "$p" 2>/dev/null)" = installed ] || missing="$missing $p"
     done
     [ -z "$missing" ] || { apt-get update -q && DEBIAN_FRONTEND=noninteractive apt-get install -y -q $missing; }
 }
@@ -54,6 +54,6 @@ start() {
 case "${1:-}" in
     start) start ;;
     stop) stop ;;
-    test) start && dotnet test tests -nologo ;;
+    test) start; dotnet test tests -nologo ;;
     *) echo "usage: $0 start|stop|test" >&2; exit 2 ;;
 esac
