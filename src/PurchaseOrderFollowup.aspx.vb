@@ -19,27 +19,19 @@ Partial Class PharmacyStore_PurchaseOrderFollowup
             LoadRights()
             FillRepeater()
 
-            Dim cancelreason As String = ""
-
-            cancelreason = objBLL.GetCancelRemarkParameter(Session("HoCode"))
-            hidCancelParam.Value = cancelreason
+            hidCancelParam.Value = objBLL.GetCancelRemarkParameter(Session("HoCode"))
         End If
     End Sub
 
     Private Sub LoadRights()
         Dim objMenu As New MenuBLL
         Dim dtFormRole As New DataTable
-        Dim objLABParameterSettingDTO As Cylaza.Sysatro.CAS.Core.LABParameterSettingDTO
-        Dim strSQL As New Text.StringBuilder
-        Dim ReturnValue As String = ""
         dtFormRole = objMenu.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "PS", "S", "")
         Me.ViewState("Rights") = dtFormRole
-        objLABParameterSettingDTO = New Cylaza.Sysatro.CAS.Core.LABParameterSettingDTO
         _genFn.CheckSession()
     End Sub
 
     Protected Function checkDisplay(ByVal UsCode As Object, ByVal Cancel As String, ByVal Close As String) As String
-        Dim ReturnValue As String
         Dim Display As String = "style='float: left; z-index: 150;cursor: pointer;'"
         If Not IsDBNull(UsCode) Then
             Display = "style='float: left; z-index: 150;cursor: pointer;display:none;'"
@@ -50,14 +42,13 @@ Partial Class PharmacyStore_PurchaseOrderFollowup
                 Display = "style='float: left; z-index: 150;cursor: pointer;display:none;'"
             End If
         End If
-        ReturnValue = Display
-        Return ReturnValue
+        Return Display
     End Function
 
     <WebMethod()> _
     Public Shared Function LoadItemList(ByVal pocSlno As String) As String
         Try
-            Dim objBLL As New Cylaza.Sysatro.CAS.Domain.PharmacyStoreBLL
+            Dim objBLL As New PharmacyStoreBLL
             Dim dt As New DataTable
             dt = objBLL.GetPurchaseOrderDetailData(pocSlno, "E"c, False, True)
             Dim dt1 As New DataTable()
@@ -108,7 +99,6 @@ Partial Class PharmacyStore_PurchaseOrderFollowup
             Dim _genFn As New GenFunction
             _genFn.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " + ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
             Return Nothing
-        Finally
         End Try
     End Function
 
@@ -133,10 +123,7 @@ Partial Class PharmacyStore_PurchaseOrderFollowup
     End Function
 
     Protected Function RoundAmount(ByVal Input As Object) As String
-        Dim RoundA As Integer = 2
-        RoundA = objBLL.GetHospitalParam()
-        Dim a As String = FormatNumber(CDbl(Input), RoundA)
-        Return a
+        Return FormatNumber(CDbl(Input), objBLL.GetHospitalParam())
     End Function
 
     Private Sub FillRepeater()
@@ -160,7 +147,6 @@ Partial Class PharmacyStore_PurchaseOrderFollowup
             End If
             _genFn.RunScript(Me, "$('#divLeftMenu').hide();", True)
             dt = objBLL.GetPurchaseOrderListFollowup(Session("StoreCounter"), dtFrom, dtTo, hdnItemcode.Value.Trim(), hdnSuppliercode.Value.Trim())
-            Dim temp As String = ""
             rptPurchaseList.DataSource = dt
             rptPurchaseList.DataBind()
         Catch ex As Exception
@@ -180,12 +166,11 @@ Partial Class PharmacyStore_PurchaseOrderFollowup
         FillRepeater()
     End Sub
 
-    <System.Web.Services.WebMethod()> _
+    <WebMethod()> _
     Public Shared Function Updatefollowupdetails(ByVal paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
-        Dim _genFn As New GenFunction
         Dim success As New Dictionary(Of String, String)
         Dim objBLL As New PharmacyStoreBLL
-        Dim success_error As Boolean = False
+        Dim updated As Boolean = False
         Dim Pocslno, Itcode As String
         Dim Deldate As String
         Dim remarks As String
@@ -193,8 +178,8 @@ Partial Class PharmacyStore_PurchaseOrderFollowup
         remarks = paramData.Item("Remarks").ToString
         Deldate = paramData.Item("Deldate").ToString
         Itcode = paramData.Item("Itcode").ToString
-        success_error = objBLL.UpdateFollowup(Pocslno, remarks, CDate(Deldate), Itcode, Nothing)
-        If success_error = True Then
+        updated = objBLL.UpdateFollowup(Pocslno, remarks, CDate(Deldate), Itcode, Nothing)
+        If updated Then
             success.Add("success", "1")
         Else
             success.Add("success", "0")
@@ -202,22 +187,20 @@ Partial Class PharmacyStore_PurchaseOrderFollowup
         Return success
     End Function
 
-    <System.Web.Services.WebMethod()> _
+    <WebMethod()> _
     Public Shared Function EnterFollowupDetails(ByVal paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
         Dim _genFn As New GenFunction
-        Dim _genFn1 As New GenFunction
         Dim dtdate As Date
-        Dim poetailList As New List(Of PurchaseOrderDetailDTO)
+        Dim poDetailList As New List(Of PurchaseOrderDetailDTO)
         Dim objBLL As New PharmacyStoreBLL
-        Dim _roperror As Boolean = False
+        Dim updated As Boolean = False
         Dim success As New Dictionary(Of String, String)
 
         Dim rfrmdate As Date
         Dim succErr As Dictionary(Of String, String)
-        Dim index As Integer
         Try
-            Dim aa As String = paramData.Item("itemDetail").ToString
-            Dim sp As String() = aa.Split("~"c)
+            Dim itemDetail As String = paramData.Item("itemDetail").ToString
+            Dim sp As String() = itemDetail.Split("~"c)
             Dim s As String
             Dim al As New System.Collections.ArrayList
             For Each s In sp
@@ -225,14 +208,13 @@ Partial Class PharmacyStore_PurchaseOrderFollowup
             Next
             Dim strval As String()
             Dim val As Object
-            Dim poetailDTO As PurchaseOrderDetailDTO
+            Dim poDetailDTO As PurchaseOrderDetailDTO
             Dim ch As String
             For Each val In al
-                index = index + 1
                 ch = val.ToString.Substring(0, 1)
                 If ch = "," Then val = val.ToString.Remove(0, 1)
                 strval = val.Split(",")
-                poetailDTO = New PurchaseOrderDetailDTO
+                poDetailDTO = New PurchaseOrderDetailDTO
                 If Not _genFn.ConvertToDate(strval(1), dtdate, "dd/MM/yyyy") Then
                     Throw New Exception("Invalid delivery date")
                 End If
@@ -240,23 +222,23 @@ Partial Class PharmacyStore_PurchaseOrderFollowup
                     Throw New Exception("Invalid delivery date")
                 End If
                 If strval(5) = "true" Or dtdate <> rfrmdate Then
-                    poetailDTO.T_DLYDATE = dtdate
-                    poetailDTO.POC_SLNO = strval(2)
-                    poetailDTO.IT_CODE = strval(3)
-                    poetailDTO.POC_CANCEL = IIf(strval(5) = "true", "C", "")
-                    poetailDTO.POC_REMARK = strval(4)
-                    poetailList.Add(poetailDTO)
+                    poDetailDTO.T_DLYDATE = dtdate
+                    poDetailDTO.POC_SLNO = strval(2)
+                    poDetailDTO.IT_CODE = strval(3)
+                    poDetailDTO.POC_CANCEL = IIf(strval(5) = "true", "C", "")
+                    poDetailDTO.POC_REMARK = strval(4)
+                    poDetailList.Add(poDetailDTO)
                 End If
             Next
-            _roperror = objBLL.UpdateFollowup("", "", Nothing, "Y", poetailList)
-            If _roperror = True Then
+            updated = objBLL.UpdateFollowup("", "", Nothing, "Y", poDetailList)
+            If updated Then
                 success.Add("success", "1")
             Else
                 success.Add("success", "0")
             End If
             succErr = success
         Catch ex As Exception
-            _genFn1.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " + ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFn.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " + ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
             succErr = Nothing
         End Try
         Return succErr

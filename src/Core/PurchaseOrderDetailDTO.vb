@@ -10,10 +10,4 @@ Namespace Cylaza.Sysatro.CAS.Core
         Public Property POC_CANCEL As String
         Public Property POC_REMARK As String
     End Class
-
-    ''' <summary>
-    ''' The laboratory parameter settings of a page. The follow-up page only creates it.
-    ''' </summary>
-    Public Class LABParameterSettingDTO
-    End Class
 End Namespace
