@@ -1,8 +1,8 @@
 ''' <summary>
-''' One test a job of the purchase order follow-up page, then the rules they rest on, through the
+''' The purchase order follow-up page's tasks, then the rules they rest on, through the
 ''' running site. Each test loads the sample data afresh.
 ''' </summary>
-Public Class JobTests
+Public Class PurchaseOrderFollowupTests
     Private ReadOnly Site As New Site()
 
     Public Sub New()
